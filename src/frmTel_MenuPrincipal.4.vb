@@ -310,9 +310,9 @@ Partial Public Class frmTel_MenuPrincipal
             Case 0, 2
                 ' The first two characters of the current directory are its drive, such as "C:".
                 ' The result therefore depends on the working directory at load time.
-                mPathPdf = Mid(CurDir, 1, 2) & "\VantoraDocs\HojasDeServicio\Telefono\"
+                mPathPdf = Mid(CurDir, 1, 2) & "\SierraDocs\HojasDeServicio\Telefono\"
             Case 1
-                mPathPdf = "\\" & modNomSvrSql & "\c\VantoraDocs\HojasDeServicio\Telefono\"
+                mPathPdf = "\\" & modNomSvrSql & "\c\SierraDocs\HojasDeServicio\Telefono\"
         End Select
         chkPdf.Checked = True
 

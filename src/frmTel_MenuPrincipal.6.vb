@@ -122,6 +122,7 @@ Partial Public Class frmTel_MenuPrincipal
         ' ShowDialog blocks, so the "R" audit entry is written only after the print dialog
         ' closes.
         frmImp.ShowDialog()
+        Call Enviar_Correo()
 
         ' A save logs two audit entries: "A" inside Proceso_Grabar for the insert, then "R"
         ' here for the printed sheet.

@@ -431,7 +431,7 @@ Partial Public Class frmTel_MenuPrincipal
 
         ' These fields stay empty if ss.dat cannot be read or decrypted, since errors are
         ' swallowed.
-        mPswUsr = "" : mPswDoc = "" : mPswSft = "" : mPswUti = "" : mPswSql = "" : mPswLic = ""
+        mPswUsr = "" : mPswDoc = "" : mPswSft = "" : mPswUti = "" : modPswSql = "" : mPswLic = ""
         strVerSft = strPF & strDirUti & "ss.dat"
 
         Try
@@ -445,7 +445,7 @@ Partial Public Class frmTel_MenuPrincipal
             mPswDoc = Mid(strLinea, 11, 10).Trim()
             mPswSft = Mid(strLinea, 21, 10).Trim()
             mPswUti = Mid(strLinea, 31, 10).Trim()
-            mPswSql = Mid(strLinea, 41, 10).Trim()
+            modPswSql = Mid(strLinea, 41, 10).Trim()
             mPswBd = Mid(strLinea, 51, 10).Trim()
             mPswSrv = Mid(strLinea, 61, 10).Trim()
             mPswLic = Mid(strLinea, 71, 10).Trim()
@@ -615,6 +615,18 @@ Partial Public Class frmTel_MenuPrincipal
             cnnBDCxc.Close()
             cnnBDCxc.Dispose()
         End Try
+
+    End Sub
+    Private Sub Calcular_SaldoVencido()
+
+        ' Cargos (aDeb) menos abonos (aHab) de los documentos vencidos que leyó Leer_Cargos.
+        decCar = 0
+        decAbo = 0
+        For intI = 0 To davCdx.Count - 1
+            decCar = decCar + davCdx.Item(intI).Item("aDeb")
+            decAbo = decAbo + davCdx.Item(intI).Item("aHab")
+        Next
+        decSalVen = decCar - decAbo
 
     End Sub
 End Class

@@ -1,0 +1,7 @@
+Option Strict Off
+Option Explicit On
+
+''' <summary>Importe con letra.</summary>
+Public Class claseImporteAtexto
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmTel_AnoOperacion
+
+End Class

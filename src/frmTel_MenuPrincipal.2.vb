@@ -1,4 +1,0 @@
-Partial Public Class frmTel_MenuPrincipal
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,0 +1,11 @@
+''' <summary>
+''' Se muestra con ShowDialog y se cierra sola al cumplirse el Timer1.
+''' </summary>
+Public Class frmTel_Splash
+
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Timer1.Enabled = False
+        Me.Close()
+    End Sub
+
+End Class
