@@ -35,7 +35,6 @@ Partial Class frmPol_Fin
         '
         'Timer1
         '
-        Me.Timer1.Enabled = True
         Me.Timer1.Interval = 1200
         '
         'frmPol_Fin

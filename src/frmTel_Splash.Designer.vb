@@ -35,7 +35,6 @@ Partial Class frmTel_Splash
         '
         'Timer1
         '
-        Me.Timer1.Enabled = True
         Me.Timer1.Interval = 1500
         '
         'frmTel_Splash

@@ -1,7 +1,11 @@
 ''' <summary>
-''' Se muestra con ShowDialog y se cierra sola al cumplirse el Timer1.
+''' Se muestra con ShowDialog y se cierra sola al cumplirse el Timer1, que arranca al mostrarse.
 ''' </summary>
 Public Class frmTel_Splash
+
+    Private Sub frmTel_Splash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Timer1.Enabled = True
+    End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Timer1.Enabled = False
