@@ -29,7 +29,7 @@ esperar_puerto() {
 }
 
 servicios() {
-    mkdir -p "$estado" "$SYMERIX_CORREO"
+    mkdir -p "$estado" "$SYMERIX_CORREO"/{new,cur,tmp}
     if ! (exec 3<>/dev/tcp/127.0.0.1/3306) 2>/dev/null; then
         rm -rf "$estado/mariadb"
         mariadb-install-db --datadir="$estado/mariadb" --user=root --auth-root-authentication-method=normal >/dev/null || return 1

@@ -148,7 +148,7 @@ CREATE TABLE PolHat (
     PolHat_NomSis nvarchar(60) NULL,
     PolHat_NomSol nvarchar(60) NULL,
     PolHat_FecAse datetime NULL,
-    PolHat_HorAse nvarchar(10) NULL,
+    PolHat_HorAse nvarchar(20) NULL,
     PolHat_TieAse nvarchar(8) NULL,
     PolHat_CtoAse decimal(18,2) NULL,
     PolHat_DesAse nvarchar(1000) NULL

@@ -88,7 +88,7 @@ Public Module Apoyo
         ' Correo por el servidor SMTP local, sin SSL.
         Insertar(BD_OPE, "OpePrm", 107, New Dictionary(Of Integer, Object) From {
             {0, "0001"}, {7, "12"}, {32, StrDup(250, "0")}, {93, "C01"}, {94, "127.0.0.1"}, {96, "1"}, {97, "2525"},
-            {98, "asesoria@symerix.test"}, {99, "x"}, {100, " Hoja de servicio"}, {101, "Hoja de servicio"}, {102, "copias@symerix.test"}})
+            {98, "asesoria@symerix.test"}, {99, "x"}, {100, "Hoja de servicio"}, {101, "Hoja de servicio"}, {102, "copias@symerix.test"}})
         Ejecutar(BD_OPE, "INSERT INTO OpeCiu VALUES ('C01', 'MONTERREY', 'NUEVO LEON', 'MEXICO')")
         Ejecutar(BD_OPE, "INSERT INTO OpeGpo VALUES ('G1', 'GRUPO UNO')")
         Cliente("00010", "ACME SA", "ACME", "N01", "cliente@acme.test", "copia@acme.test")
