@@ -48,6 +48,8 @@ Module Columnas
 End Module
 
 Class Respuesta
+    ''' <summary>SQL_Latin1_General_CP1_CI_AS, the collation of every character column.</summary>
+    Public Shared ReadOnly COLACION As Byte() = {&H9, &H4, &HD0, &H0, &H34}
     Private ReadOnly ms As New MemoryStream
 
     Function ToArray() As Byte()
@@ -98,7 +100,7 @@ Class Respuesta
             I32(0) : U16(&H9)          ' user type; nullable, read/write
             B(c.Tipo)
             Select Case c.Tipo
-                Case &HE7 : U16(CUShort(c.Largo)) : Bytes(New Byte() {&H9, &H4, &HD0, &H0, &H34})
+                Case &HE7 : U16(CUShort(c.Largo)) : Bytes(COLACION)
                 Case &H6A : B(17) : B(c.Precision) : B(c.Escala)
                 Case Else : B(CByte(c.Largo))
             End Select

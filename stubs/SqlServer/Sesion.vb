@@ -3,15 +3,12 @@
 ' DONE, ERROR), each statement run on the session's own MariaDB connection.
 Imports System.IO
 Imports System.Net.Sockets
-Imports System.Numerics
 Imports System.Text
 Imports MySqlConnector
 
 Class Sesion
 
     Private Const TAM_PAQUETE As Integer = 4096
-    Private Shared ReadOnly COLACION As Byte() = {&H9, &H4, &HD0, &H0, &H34}
-    Private Shared ReadOnly FECHA_BASE As New Date(1900, 1, 1)
 
     Private ReadOnly cliente As TcpClient
     Private ReadOnly flujo As NetworkStream
@@ -152,7 +149,7 @@ Class Sesion
         End Try
 
         r.EnvChange(1, If(strBase = "", "master", strBase), "master")
-        r.B(&HE3) : r.U16(8) : r.B(7) : r.B(5) : r.Bytes(COLACION) : r.B(0)
+        r.B(&HE3) : r.U16(8) : r.B(7) : r.B(5) : r.Bytes(Respuesta.COLACION) : r.B(0)
         r.EnvChange(4, CStr(TAM_PAQUETE), CStr(TAM_PAQUETE))
         ' LOGINACK: the client's TDS version in network order, then the server's name and version.
         Dim nombre As String = "Microsoft SQL Server"
