@@ -13,6 +13,9 @@ export SYMERIX_CORREO=$estado/correo
 licencia=000001
 ano=2026
 sqlserver="dotnet $raiz/stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll"
+# Configuración regional del programa y de sus pruebas: fecha corta dd-MM-yyyy (la exige el arranque)
+# y punto decimal (el SQL escribe los Decimal con CStr). Mono la toma sólo de LANG.
+idioma=en_IN.UTF-8
 
 compilar() {
     dotnet build "$raiz/stubs/SqlServer/SqlServer.vbproj" -nologo -v q || return 1
@@ -86,7 +89,7 @@ case "${1:-}" in
         mkdir -p "$estado"; pantalla
         runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48
         cd "$raiz/tests/SymeRix.Tests/bin/Debug/net48" || exit 1
-        MONO_IOMAP=all LANG=es_CL.UTF-8 timeout 1800 mono "$runner/xunit.console.exe" SymeRix.Tests.dll -parallel none \
+        MONO_IOMAP=all LANG=$idioma timeout 1800 mono "$runner/xunit.console.exe" SymeRix.Tests.dll -parallel none \
             | grep -v "Gtk-WARNING\|fallback 'C' locale" | tee "$estado/pruebas.log"
         codigo=${PIPESTATUS[0]}
         linea=$(grep -oP 'Total: \d+, Errors: \d+, Failed: \d+' "$estado/pruebas.log" | tail -n 1)
@@ -104,7 +107,7 @@ case "${1:-}" in
         mkdir -p "$programfiles/Sistemas SIERRA/Asesoría Telefónica"
         cp "$raiz/stubs/Calc/bin/Debug/net48/Calc.exe" "$programfiles/Sistemas SIERRA/Asesoría Telefónica/"
         cd "$raiz/src/bin/Debug/net48" || exit 1
-        MONO_IOMAP=all LANG=es_CL.UTF-8 mono SymeRix.exe
+        MONO_IOMAP=all LANG=$idioma mono SymeRix.exe
         ;;
     *) sed -n '2,7p' "$0"; exit 2 ;;
 esac

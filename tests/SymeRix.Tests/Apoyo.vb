@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Globalization
 Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -58,7 +57,6 @@ Public Module Apoyo
 
     ''' <summary>Empties every table and puts in the data the tests share.</summary>
     Public Sub Reiniciar()
-        Cultura()
         For Each t In {"SegAnos", "SegOpciones", "SegUsuarios", "SegBitacora"}
             Ejecutar("BDSeg", "DELETE FROM " & t)
         Next
@@ -106,17 +104,6 @@ Public Module Apoyo
 #End Region
 
 #Region "Licencia, acceso y arranque"
-
-    ''' <summary>
-    ''' The regional settings the licence chain demands (short date dd-MM-yyyy), on Mexican
-    ''' Spanish numbers.
-    ''' </summary>
-    Public Sub Cultura()
-        Dim ci As CultureInfo = CType(CultureInfo.GetCultureInfo("es-MX").Clone(), CultureInfo)
-        ci.DateTimeFormat.ShortDatePattern = "dd-MM-yyyy"
-        Threading.Thread.CurrentThread.CurrentCulture = ci
-        CultureInfo.DefaultThreadCurrentCulture = ci
-    End Sub
 
     ''' <summary>The values that the start's licence part and the login set.</summary>
     Public Sub Licencia(Optional strUsuario As String = "001")

@@ -16,7 +16,6 @@ Public Class InicioTests
         Dim hilo As New Threading.Thread(
             Sub()
                 Try
-                    Cultura()
                     Dim app As Object = Activator.CreateInstance(GetType(frmTel_MenuPrincipal).Assembly.GetType("SymeRix.My.MyApplication"), True)
                     ' As the framework starts it: OnCreateMainForm, then the message loop of that form.
                     Llamar(app, "OnCreateMainForm")
