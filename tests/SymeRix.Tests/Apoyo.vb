@@ -174,6 +174,8 @@ Public Module Apoyo
         Llamar(frm, "Verificar_Carpeta")
         mPathPdf = Mid(CurDir, 1, 2) & "\SierraDocs\HojasDeServicio\Telefono\"
         Ctl(frm, "chkPdf").Checked = True
+        Fijar(frm, "strPF", Environment.GetEnvironmentVariable("programfiles"))
+        Ctl(frm, "sbaPrincipal").Panels(4).Text = Diagnostics.FileVersionInfo.GetVersionInfo(Campo(frm, "strPF") & "\Vantora\Asesoria Telefónica\SymeRix.Exe").FileVersion
         Llamar(frm, "Tool_tips")
         m.Dispose()
         Assert.Empty(m.Vistos)

@@ -51,6 +51,7 @@ Public Class InicioTests
             Assert.Contains("Versión 1.0.0", strAcerca)
             Assert.Contains("Sistemas Sierra", strAcerca)
         End Using
+        Assert.Equal("1.0.0.0", Ctl(frm, "sbaPrincipal").Panels(4).Text)
         Cerrar(frm)
     End Sub
 
