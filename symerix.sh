@@ -115,8 +115,8 @@ case "${1:-}" in
     servicios) compilar && servicios ;;
     detener) detener ;;
     pruebas)
-        # Servicios y datos nuevos en cada corrida, con el esquema del día.
-        detener; rm -rf "$estado"
+        # Servicios y datos nuevos en cada corrida, con el esquema del día; se detienen al salir.
+        detener; rm -rf "$estado"; trap detener EXIT
         compilar && servicios && instalar || exit 1
         pantalla
         runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48
@@ -128,7 +128,6 @@ case "${1:-}" in
         total=$(echo "$linea" | grep -oP 'Total: \K\d+'); fallas=$(echo "$linea" | grep -oP 'Failed: \K\d+')
         errores=$(echo "$linea" | grep -oP 'Errors: \K\d+')
         echo "$(( ${total:-0} - ${fallas:-0} )) passed, $(( ${fallas:-0} + ${errores:-0} )) failed"
-        detener
         [ "$codigo" = 0 ] && [ -n "$linea" ] && [ "${fallas:-1}" = 0 ]
         ;;
     iniciar)
