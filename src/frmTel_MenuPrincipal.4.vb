@@ -212,6 +212,7 @@ Partial Public Class frmTel_MenuPrincipal
                   "El supervisor debe autorizarle opciones, " & Chr(13) & _
                   "en el Sistema de Seguridad.", _
                   "Status", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            modAccesoAutorizado = False
             Me.Close()
             Exit Sub
         End If
@@ -254,6 +255,7 @@ Partial Public Class frmTel_MenuPrincipal
             MessageBox.Show("La versión instalada de su software no puede operar con esta Base de Datos." & Chr(13) & _
                             "Instale la versión mas actualizada de software.", _
                             "Versión de software no compatible")
+            modAccesoAutorizado = False
             Me.Close()
             Exit Sub
         End If
@@ -264,6 +266,7 @@ Partial Public Class frmTel_MenuPrincipal
             MessageBox.Show("La versión instalada de su software no puede operar con esta Base de Datos." & Chr(13) & _
                             "Instale la versión mas actualizada de software.", _
                             "Versión de software no compatible")
+            modAccesoAutorizado = False
             Me.Close()
             Exit Sub
         End If
@@ -399,6 +402,8 @@ Partial Public Class frmTel_MenuPrincipal
                 End If
 
                 Grabar()
+                ' A failed save keeps the call on screen.
+                If bolError Then Exit Sub
 
                 If chkCancel.Checked = True Then
                 End If
@@ -625,7 +630,7 @@ Partial Public Class frmTel_MenuPrincipal
         Finally
             cmdFolio.Dispose()
             dapFolio.Dispose()
-            darFolio.Close()
+            If Not darFolio Is Nothing Then darFolio.Close()
             cnnBDFolio.Close()
             cnnBDFolio.Dispose()
         End Try

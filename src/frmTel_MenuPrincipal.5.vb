@@ -332,7 +332,7 @@ Partial Public Class frmTel_MenuPrincipal
         Finally
             cmdPol.Dispose()
             dapPol.Dispose()
-            darPol.Close()
+            If Not darPol Is Nothing Then darPol.Close()
             cnnBDPolPol.Close()
             cnnBDPolPol.Dispose()
         End Try
@@ -560,7 +560,7 @@ Partial Public Class frmTel_MenuPrincipal
         ' Prefix match: the DataView LIKE wildcard "*" is appended, so typing "imp" keeps
         ' descriptions that start with "imp". Empty text sets an empty filter, which shows every
         ' row.
-        strFilNom = "(aDes LIKE " & PreparaStr(txtSis.Text & "*") & ")"
+        strFilNom = "(aDes LIKE " & PreparaStr(PreparaLike(txtSis.Text) & "*") & ")"
         strFiltro = ""
         If txtSis.Text <> "" Then
             strFiltro = strFilNom
@@ -591,9 +591,9 @@ Partial Public Class frmTel_MenuPrincipal
         If chkNomCom.Checked Then
             ' chkNomCom chooses between the aNomCom and aNom columns. Changing the box takes
             ' effect the next time the filter runs.
-            strFilNom = "(aNomCom LIKE " & PreparaStr(txtCli.Text & "*") & ")"
+            strFilNom = "(aNomCom LIKE " & PreparaStr(PreparaLike(txtCli.Text) & "*") & ")"
         Else
-            strFilNom = "(aNom LIKE " & PreparaStr(txtCli.Text & "*") & ")"
+            strFilNom = "(aNom LIKE " & PreparaStr(PreparaLike(txtCli.Text) & "*") & ")"
         End If
         strFiltro = ""
         If txtCli.Text <> "" Then

@@ -37,6 +37,8 @@ Partial Public Class frmTel_MenuPrincipal
         ' the text as typed.
         strDesAse = Replace(strDesAse, "'", "")
         Call Proceso_Grabar()
+        ' A sheet that was not stored is neither printed nor mailed.
+        If bolError Then Exit Sub
         ' The m* values are copied after Proceso_Grabar, so the sheet carries the folio
         ' generated there.
         mFol = strFolio
@@ -61,13 +63,12 @@ Partial Public Class frmTel_MenuPrincipal
             ' System "37" uses support-policy wording driven by chkSop. All other systems use
             ' advisory-policy wording driven by chkSis.
             Case "37"
-                ' If support is checked, advisory is unchecked and there is a cost, both lines
-                ' end up empty.
+                ' If support is checked and there is a cost, both lines end up empty.
                 If chkSop.Checked = False And decCtoAse > 0 Then
                     mMsg2 = "** SOLICITE INFORMACION DE NUESTRA POLIZA DE SOPORTE **"
                     mMsg3 = "INCLUYE REPARACIONES, Y MANTENIMIENTO PREVENTIVO. "
                 Else
-                    If chkSis.Checked = True And decCtoAse = 0 Then
+                    If chkSop.Checked = True And decCtoAse = 0 Then
                         mMsg2 = "SU POLIZA DE SOPORTE, CUBRE EL COSTO DE ESTE SERVICIO."
                         mMsg3 = ""
                     Else
@@ -170,6 +171,7 @@ Partial Public Class frmTel_MenuPrincipal
             dapPol.InsertCommand = New SqlClient.SqlCommand(strPol, cnnBDPol)
             strDatos = strPol
             Call Actualiza_datos()
+            If bolError Then Exit Sub
             strTipo = "A"
             strActividad = "Alta: Hoja de asesoría telefónica " + strFolio + ", " + dtpFecAse.Value.ToShortDateString + ", " + strNumCli + " " + strNomFis + ", " + strNumAse + " " + strNomAse + ", " + strNomSis
             If Len(strActividad) > 200 Then
@@ -183,8 +185,7 @@ Partial Public Class frmTel_MenuPrincipal
             dapPol.Dispose()
         End Try
 
-        ' This runs even when the PolHat insert above failed, because that Catch only shows
-        ' the message and does not rethrow.
+        ' This runs only when the PolHat insert above was stored.
         Call Proceso_GrabarHS()
     End Sub
 
@@ -310,17 +311,18 @@ Partial Public Class frmTel_MenuPrincipal
             MessageBox.Show("Error al leer registro: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
-            darTemp.Close()
+            If Not darTemp Is Nothing Then darTemp.Close()
             cnnBDSEG.Close()
             cnnBDSEG.Dispose()
         End Try
     End Sub
 
     ''' <summary>
-    ''' Failures are shown here and not rethrown. The caller's next steps, such as the Alta
-    ''' audit entry and the Beep, still run.
+    ''' Failures are shown here and not rethrown; bolError tells the caller that nothing was
+    ''' stored.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDPol.ConnectionString = modstrcnnBDPol
             cnnBDPol.Open()
@@ -328,6 +330,7 @@ Partial Public Class frmTel_MenuPrincipal
             cmdDatos.ExecuteNonQuery()
         Catch excepcion As Exception
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolError = True
         Finally
             cmdDatos.Dispose()
             cnnBDPol.Close()
@@ -413,7 +416,7 @@ Partial Public Class frmTel_MenuPrincipal
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDOpeCli.Close()
             cnnBDOpeCli.Dispose()
         End Try
@@ -442,7 +445,7 @@ Partial Public Class frmTel_MenuPrincipal
         Finally
             cmdPol.Dispose()
             dapPol.Dispose()
-            darPol.Close()
+            If Not darPol Is Nothing Then darPol.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -477,7 +480,7 @@ Partial Public Class frmTel_MenuPrincipal
         Finally
             cmdZon.Dispose()
             dapZon.Dispose()
-            darZon.Close()
+            If Not darZon Is Nothing Then darZon.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -524,7 +527,7 @@ Partial Public Class frmTel_MenuPrincipal
         Finally
             cmdZon.Dispose()
             dapZon.Dispose()
-            darZon.Close()
+            If Not darZon Is Nothing Then darZon.Close()
             cnnBDPol.Close()
             cnnBDPol.Dispose()
         End Try

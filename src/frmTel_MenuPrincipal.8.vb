@@ -133,7 +133,7 @@ Partial Public Class frmTel_MenuPrincipal
             ' field itself.
             cmdOpe.Dispose()
             dapOpe.Dispose()
-            darOpe.Close()
+            If Not darOpe Is Nothing Then darOpe.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -171,7 +171,7 @@ Partial Public Class frmTel_MenuPrincipal
         Finally
             cmdPrm.Dispose()
             dapPrm.Dispose()
-            darPrm.Close()
+            If Not darPrm Is Nothing Then darPrm.Close()
             cnnBDPol.Close()
             cnnBDPol.Dispose()
         End Try
@@ -213,7 +213,7 @@ Partial Public Class frmTel_MenuPrincipal
         Finally
             cmdCiudades.Dispose()
             dapCiudades.Dispose()
-            darCiudades.Close()
+            If Not darCiudades Is Nothing Then darCiudades.Close()
             cnnBDOpeCiu.Close()
             cnnBDOpeCiu.Dispose()
         End Try

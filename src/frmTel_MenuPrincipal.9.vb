@@ -83,8 +83,13 @@ Partial Public Class frmTel_MenuPrincipal
         ' order. That is the order the array was built in, so the dropped fourth point is the
         ' lower-right corner.
         gr9.DrawImage(img, points9)
+        gr9.Dispose()
+        img.Dispose()
 
+        ' The previous frame is released once it is replaced, so each tick frees its bitmap.
+        Dim imgAnt As Image = PicLogo.Image
         PicLogo.Image = bm_out9
+        If Not imgAnt Is Nothing Then imgAnt.Dispose()
         ' Once 360 has been drawn the spin stops, and the counter restarts at 1 for the next cycle
         ' started by Timer2.
         If intIr > 360 Then
@@ -284,10 +289,15 @@ Partial Public Class frmTel_MenuPrincipal
                     MyMailMessage.Attachments.Dispose()
                 Catch Err As Exception
                     MessageBox.Show(Err.Message.ToString)
+                Finally
+                    MyMailMessage.Dispose()
+                    Smtp.Dispose()
                 End Try
             Catch err As Exception
                 MessageBox.Show(err.Message.ToString)
             End Try
+            ' A failed send or message leaves the PDF open until this releases it.
+            attached.Dispose()
 
 
         Catch errores As Exception
@@ -526,7 +536,7 @@ Partial Public Class frmTel_MenuPrincipal
         Finally
             cmdAse.Dispose()
             dapAse.Dispose()
-            darAse.Close()
+            If Not darAse Is Nothing Then darAse.Close()
             cnnBDPolAse.Close()
             cnnBDPolAse.Dispose()
         End Try

@@ -241,4 +241,12 @@ Public Module modGeneral
         End Try
     End Sub
 
+    ''' <summary>
+    ''' El texto tecleado como literal de un filtro LIKE de DataView: *, %, [ y ] van entre
+    ''' corchetes, así "A*B" busca "A*B" y no rompe la expresión.
+    ''' </summary>
+    Public Function PreparaLike(ByVal strTexto As String) As String
+        Return System.Text.RegularExpressions.Regex.Replace(strTexto, "[\[\]*%]", "[$0]")
+    End Function
+
 End Module

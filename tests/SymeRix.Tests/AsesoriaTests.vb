@@ -94,6 +94,28 @@ Public Class AsesoriaTests
     End Sub
 
     <Fact>
+    Public Sub Una_hoja_que_la_base_rechaza_avisa_y_no_se_registra_ni_se_imprime()
+        Reiniciar()
+        Dim frm = Principal()
+        Using m As New Modales()
+            Elegir(frm, "Sis", "NOM")
+            Elegir(frm, "Cli", "BE")
+            Capturar(frm, "00:45:10:3")
+            ' PolHat_DesAse takes 1,000 characters.
+            Ctl(frm, "txtDesAse").Text = StrDup(1001, "x")
+            Boton(frm, 6)
+            Assert.Single(m.Con("Error al actualizar datos"))
+            Assert.Empty(m.Con("frmTel_ImpReportes"))
+        End Using
+        Assert.Equal(0, Tabla("BDPol", "SELECT * FROM PolHat").Rows.Count)
+        Assert.Equal(0, Tabla("BDPol", "SELECT * FROM PolHse").Rows.Count)
+        Assert.Equal(0, Tabla("BDSeg", "SELECT * FROM SegBitacora WHERE SegBitacora_Tipo IN ('A', 'R')").Rows.Count)
+        ' The call stays on screen to be saved again.
+        Assert.Equal("00020", Ctl(frm, "lblNumCli").Text)
+        Cerrar(frm)
+    End Sub
+
+    <Fact>
     Public Sub Validar_Grabar_se_detiene_en_el_primer_campo_vacio_y_solo_lo_marca()
         Reiniciar()
         Dim frm = Principal()

@@ -1,6 +1,6 @@
 ''' <summary>
-''' The first commit's own SQL through the SQL Server stand-in: the folio, the client list and the
-''' user's options.
+''' The first commit's own SQL through the SQL Server stand-in: the folio, the client list, the
+''' user's options, and a database that does not open.
 ''' </summary>
 Public Class BaseDatosTests
 
@@ -47,6 +47,26 @@ Public Class BaseDatosTests
         Assert.Equal(0, Campo(frm, "intOpc"))
         Assert.Equal(StrDup(100, "0"), modOpciones)
         Cerrar(frm)
+    End Sub
+
+    <Fact>
+    Public Sub Una_base_que_no_abre_se_avisa_y_se_sigue_sin_sus_datos()
+        Reiniciar()
+        Licencia()
+        ' No server listens on port 1, and the refusal comes within a second.
+        modstrCnnBDSEG = Cadena("BDSeg").Replace("127.0.0.1", "127.0.0.1,1") & ";Connect Timeout=1"
+        modstrcnnBDPol = modstrCnnBDSEG
+        ' A window whose readers have never been opened.
+        Dim frm As New frmTel_MenuPrincipal
+        Using m As New Modales()
+            For Each strLectura In {"Leer_Opciones", "Leer_Folio", "Leer_Pol", "Leer_Asesor"}
+                Llamar(frm, strLectura)
+            Next
+            Assert.Equal(4, m.Vistos.Count)
+        End Using
+        Assert.Equal(StrDup(100, "0"), modOpciones)
+        Assert.False(Campo(frm, "bolExisteAse"))
+        frm.Dispose()
     End Sub
 
 End Class
