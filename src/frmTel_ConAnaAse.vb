@@ -214,8 +214,7 @@ Partial Public Class frmTel_ConAnaAse
                 ' The report receives the view with its current name filter, so it prints only the
                 ' rows on screen.
                 modDataView = davCdx
-                ' The date range only labels the report; the query in Exhibe_Asesorias has no date
-                ' condition.
+                ' The date range labels the report and bounds the query in Exhibe_Asesorias.
                 modFiltros = dtpFechaIni.Value.ToShortDateString & " al " & dtpFechaFin.Value.ToShortDateString
                 If txtNombre.Text <> "" Then
                     modFiltros = dtpFechaIni.Value.ToShortDateString & " al " & dtpFechaFin.Value.ToShortDateString & ",  " & txtNombre.Text.Trim
@@ -245,12 +244,14 @@ Partial Public Class frmTel_ConAnaAse
 
     Private Sub dtpFechaIni_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFechaIni.ValueChanged
         If bLoad = False Then
+            Exhibe_Asesorias()
             Procesa_grid()
         End If
     End Sub
 
     Private Sub dtpFechaFin_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFechaFin.ValueChanged
         If bLoad = False Then
+            Exhibe_Asesorias()
             Procesa_grid()
         End If
     End Sub
@@ -277,33 +278,36 @@ Partial Public Class frmTel_ConAnaAse
                 Case 0
                     strCdx = "SELECT PolHat_NumCli AS aNum, PolHat_NomFis AS aNom, COUNT(PolHat_NumCli) AS aTot, " & _
                                       "0.00 AS aPor, SUM(PolHat_CtoAse) AS aCto " & _
-                                      "FROM PolHat " & _
+                                      "FROM PolHat WHERE PolHat_FecAse >= @FecIni AND PolHat_FecAse < @FecFin " & _
                                       "GROUP BY PolHat_NumCli, PolHat_NomFis " & _
                                       "ORDER BY aTot DESC"
                     mTit = "NOMBRE FISCAL DE LA EMPRESA"
                 Case 1
                     strCdx = "SELECT PolHat_NumCli AS aNum, PolHat_NomCom AS aNom, COUNT(PolHat_NumCli) AS aTot, " & _
                                       "0.00 AS aPor, SUM(PolHat_CtoAse) AS aCto " & _
-                                      "FROM PolHat " & _
+                                      "FROM PolHat WHERE PolHat_FecAse >= @FecIni AND PolHat_FecAse < @FecFin " & _
                                       "GROUP BY PolHat_NumCli, PolHat_NomCom " & _
                                       "ORDER BY aTot DESC"
                     mTit = "NOMBRE COMERCIAL DE LA EMPRESA"
                 Case 2
                     strCdx = "SELECT PolHat_NumAse AS aNum, PolHat_NomAse AS aNom, COUNT(PolHat_NumAse) AS aTot, " & _
                                       "0.00 AS aPor, SUM(PolHat_CtoAse) AS aCto " & _
-                                      "FROM PolHat " & _
+                                      "FROM PolHat WHERE PolHat_FecAse >= @FecIni AND PolHat_FecAse < @FecFin " & _
                                       "GROUP BY PolHat_NumAse, PolHat_NomAse " & _
                                       "ORDER BY aTot DESC"
                     mTit = "NOMBRE DE ASESOR"
                 Case 3
                     strCdx = "SELECT PolHat_NumSis AS aNum, PolHat_NomSis AS aNom, COUNT(PolHat_NumSis) AS aTot, " & _
                                       "0.00 AS aPor, SUM(PolHat_CtoAse) AS aCto " & _
-                                      "FROM PolHat " & _
+                                      "FROM PolHat WHERE PolHat_FecAse >= @FecIni AND PolHat_FecAse < @FecFin " & _
                                       "GROUP BY PolHat_NumSis, PolHat_NomSis " & _
                                       "ORDER BY aTot DESC"
                     mTit = "DESCRIPCION DEL SISTEMA"
             End Select
             dapCdx.SelectCommand = New SqlClient.SqlCommand(strCdx, cnnBDCdx)
+            ' The range covers whole days: the end bound is the day after the last one chosen.
+            dapCdx.SelectCommand.Parameters.AddWithValue("@FecIni", dtpFechaIni.Value.Date)
+            dapCdx.SelectCommand.Parameters.AddWithValue("@FecFin", dtpFechaFin.Value.Date.AddDays(1))
             dasCdx = New DataSet
             dapCdx.Fill(dasCdx, "tblCdx")
             datCdx = dasCdx.Tables("tblCdx")
@@ -338,8 +342,7 @@ Partial Public Class frmTel_ConAnaAse
             For intI = 0 To davCdx.Count - 1
                 grdCdx.CurrentRowIndex = intI
                 ' Totals run over davCdx after its RowFilter, so they follow the name search.
-                ' Setting CurrentRowIndex walks the grid through every row and leaves it on the
-                ' last one.
+                ' Setting CurrentRowIndex walks the grid through every row.
                 intTot = intTot + CInt(davCdx.Item(grdCdx.CurrentRowIndex)("aTot"))
                 decCto = decCto + CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aCto"))
                 ' Only rows whose summed billing is exactly zero count toward the unbilled share.
@@ -348,6 +351,8 @@ Partial Public Class frmTel_ConAnaAse
                 End If
                 grdCdx.CurrentRowIndex = intI
             Next
+            ' Back to the first row, the one Procesa_grid selects.
+            grdCdx.CurrentRowIndex = 0
         End If
         lblReg.Text = davCdx.Count.ToString
         lblTot.Text = intTot.ToString
@@ -409,7 +414,7 @@ Partial Public Class frmTel_ConAnaAse
     Private Sub Ejecuta_Filtro()
         ' The appended "*" makes this a prefix match. PreparaStr doubles quotes, so a search such
         ' as ab'c becomes 'ab''c*' and does not break the filter expression.
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(PreparaLike(txtNombre.Text) & "*") & ")"
         ' Empty text clears the filter and shows every row.
         If txtNombre.Text <> "" Then
             strFiltro = strFilNombre
@@ -443,8 +448,8 @@ Partial Public Class frmTel_ConAnaAse
             Catch exc As Exception
                 datFecha2 = Today
             End Try
-            ' MinDate is set before MaxDate on each picker. Any range error is swallowed by the
-            ' outer catch, and the pickers keep their previous limits.
+            ' MinDate is set before MaxDate on each picker. Any range error is shown by the outer
+            ' catch, and the pickers keep their previous limits.
             dtpFechaIni.MinDate = datFecha1
             dtpFechaIni.MaxDate = datFecha2
             dtpFechaFin.MinDate = datFecha1
@@ -454,6 +459,7 @@ Partial Public Class frmTel_ConAnaAse
             dtpFechaIni.Text = datFecha1.ToShortDateString
             dtpFechaFin.Text = datFecha2.ToShortDateString
         Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cnnBDPolFec.Close()
             cnnBDPolFec.Dispose()

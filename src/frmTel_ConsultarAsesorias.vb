@@ -380,8 +380,7 @@ Public Class frmTel_ConsultarAsesorias
         intPorZro = 0
         If davCdx.Count > 0 Then
             For intI = 0 To davCdx.Count - 1
-                ' The grid is bound to davCdx, so grid row i is view row i. The loop leaves the
-                ' current row on the last record.
+                ' The grid is bound to davCdx, so grid row i is view row i.
                 grdCdx.CurrentRowIndex = intI
                 ' Assumes aCtoAse holds a number on every row in the view.
                 decCto = decCto + davCdx.Item(grdCdx.CurrentRowIndex).Item("aCtoAse")
@@ -391,6 +390,8 @@ Public Class frmTel_ConsultarAsesorias
                 End If
                 grdCdx.CurrentRowIndex = intI
             Next
+            ' Back to the first row, the one Procesa_grid selects.
+            grdCdx.CurrentRowIndex = 0
         End If
         lblReg.Text = davCdx.Count.ToString()
         ' For example, 12345.5 is shown as "12,345.50".
@@ -436,29 +437,30 @@ Public Class frmTel_ConsultarAsesorias
     '
     Private Sub Ejecuta_Filtro()
         '
-        strFecha1 = Format(CDate(dtpFechaIni.Value.Date), "yyyyMMdd")
-        strFecha2 = Format(CDate(dtpFechaFin.Value.Date), "yyyyMMdd")
+        strFecha1 = Format(CDate(dtpFechaIni.Value.Date), "yyyy-MM-dd")
+        strFecha2 = Format(CDate(dtpFechaFin.Value.Date.AddDays(1)), "yyyy-MM-dd")
 
-        ' Both ends of the range are inclusive. The whole filter is rebuilt on every call,
-        ' replacing the previous RowFilter.
-        strFilFecha = "(aFecAse >= " & PreparaStr(dtpFechaIni.Value) & " AND aFecAse <= " & PreparaStr(dtpFechaFin.Value) & ")"
+        ' Both ends of the range are inclusive whole days: the end bound is the day after. The
+        ' #yyyy-MM-dd# literals do not depend on the culture's day and month order. The whole
+        ' filter is rebuilt on every call, replacing the previous RowFilter.
+        strFilFecha = "(aFecAse >= #" & strFecha1 & "# AND aFecAse < #" & strFecha2 & "#)"
         '
         If txtNombre.Text <> "" Then
             ' Each case makes a prefix match: "AB" becomes LIKE 'AB*' and matches "ABC".
             ' PreparaStr doubles any single quotes so the typed text cannot end the literal early.
             Select Case cmbFil.SelectedIndex
                 Case 0  ' Folio
-                    strFilNombre = "(aFolio LIKE " & PreparaStr(Me.txtNombre.Text & "*") & ")"
+                    strFilNombre = "(aFolio LIKE " & PreparaStr(PreparaLike(Me.txtNombre.Text) & "*") & ")"
                 Case 1  ' Empresa
-                    strFilNombre = "(aNomFis LIKE " & PreparaStr(Me.txtNombre.Text & "*") & ")"
+                    strFilNombre = "(aNomFis LIKE " & PreparaStr(PreparaLike(Me.txtNombre.Text) & "*") & ")"
                 Case 2  ' Comercial
-                    strFilNombre = "(aNomCom LIKE " & PreparaStr(Me.txtNombre.Text & "*") & ")"
+                    strFilNombre = "(aNomCom LIKE " & PreparaStr(PreparaLike(Me.txtNombre.Text) & "*") & ")"
                 Case 3  ' Solicitante
-                    strFilNombre = "(aNomSol LIKE " & PreparaStr(Me.txtNombre.Text & "*") & ")"
+                    strFilNombre = "(aNomSol LIKE " & PreparaStr(PreparaLike(Me.txtNombre.Text) & "*") & ")"
                 Case 4  ' Asesor
-                    strFilNombre = "(aNomAse LIKE " & PreparaStr(Me.txtNombre.Text & "*") & ")"
+                    strFilNombre = "(aNomAse LIKE " & PreparaStr(PreparaLike(Me.txtNombre.Text) & "*") & ")"
                 Case 5  ' Sistema
-                    strFilNombre = "(aNomSis LIKE " & PreparaStr(Me.txtNombre.Text & "*") & ")"
+                    strFilNombre = "(aNomSis LIKE " & PreparaStr(PreparaLike(Me.txtNombre.Text) & "*") & ")"
             End Select
             ' The name condition and the date range must both hold.
             strFiltro = strFilNombre + " AND " + strFilFecha
@@ -513,7 +515,7 @@ Public Class frmTel_ConsultarAsesorias
             '
             dtpFechaIni.MinDate = datFecha1
             ' MinDate is set before MaxDate. If datFecha1 ends up later than datFecha2, the
-            ' MaxDate assignment throws, and the outer Catch swallows it with the pickers only
+            ' MaxDate assignment throws, and the outer Catch shows it with the pickers only
             ' partly set.
             dtpFechaIni.MaxDate = datFecha2
 
@@ -527,6 +529,7 @@ Public Class frmTel_ConsultarAsesorias
 
 
         Catch excFec As Exception
+            MessageBox.Show(excFec.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally     ' fecha límite
             '
             cnnBDPolFec.Close()

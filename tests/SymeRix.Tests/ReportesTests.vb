@@ -64,7 +64,8 @@ Public Class ReportesTests
             Ctl(frm, "txtNombre").Text = "LU"
             Assert.Equal({"400000002", "400000004"}, Columna(frm, "aFolio").OrderBy(Function(s) s).ToArray())
             Ctl(frm, "txtNombre").Text = ""
-            Ctl(frm, "dtpFechaIni").Value = #3/5/2026#
+            ' Whole days, whatever time of day the pickers hold.
+            Ctl(frm, "dtpFechaIni").Value = #3/5/2026 9:30:00 AM#
             Ctl(frm, "dtpFechaFin").Value = #3/9/2026#
             Assert.Equal({"400000002", "400000003"}, Columna(frm, "aFolio").OrderBy(Function(s) s).ToArray())
             Assert.Equal({"2", "250.50", "0.0"}, Totales(frm, "lblReg", "lblFac", "lblPorZro"))
@@ -117,14 +118,24 @@ Public Class ReportesTests
                 Dim frm As New frmTel_ConAnaAse
                 frm.Show()
                 Dim dav As DataView = Campo(frm, "davCdx")
-                Dim filas = dav.Cast(Of DataRowView).Select(Function(r) CStr(r("aNom")) & " " & CStr(r("aTot")) & " " & Format(r("aPor"), "0.00") & " " & Format(r("aCto"), "0.00")).OrderBy(Function(s) s).ToArray()
-                Assert.Equal(casos(intTip).Take(2).ToArray(), filas)
+                Dim Filas = Function() CType(Campo(frm, "davCdx"), DataView).Cast(Of DataRowView).Select(Function(r) CStr(r("aNom")) & " " & CStr(r("aTot")) & " " & Format(r("aPor"), "0.00") & " " & Format(r("aCto"), "0.00")).OrderBy(Function(s) s).ToArray()
+                Assert.Equal(casos(intTip).Take(2).ToArray(), Filas())
                 Assert.Equal(casos(intTip).Skip(2).ToArray(), Totales(frm, "lblReg", "lblTot", "lblFac", "lblPorZro"))
                 If intTip = 3 Then
                     Ctl(frm, "txtNombre").Text = "TEL"
                     Assert.Equal({"TELEFONO"}, Columna(frm, "aNom"))
                     Assert.Equal(100D, CDec(dav(0)("aPor")))
                     Assert.Equal({"1", "1", "100.00", "0.0"}, Totales(frm, "lblReg", "lblTot", "lblFac", "lblPorZro"))
+                    ' A new date reads the table again, and the range bounds the counts and the shares.
+                    Ejecutar("BDPol", "UPDATE PolHat SET PolHat_NomSis = 'TEL*FONO [IP]' WHERE PolHat_NumSis = '37'")
+                    Ctl(frm, "txtNombre").Text = ""
+                    Ctl(frm, "dtpFechaIni").Value = #3/5/2026#
+                    Ctl(frm, "dtpFechaFin").Value = #3/9/2026#
+                    Assert.Equal({"NOMINAS 1 50.00 150.50", "TEL*FONO [IP] 1 50.00 100.00"}, Filas())
+                    Assert.Equal({"2", "2", "250.50", "0.0"}, Totales(frm, "lblReg", "lblTot", "lblFac", "lblPorZro"))
+                    ' Wildcards and brackets typed in the search are plain characters.
+                    Ctl(frm, "txtNombre").Text = "TEL*FONO [I"
+                    Assert.Equal({"TEL*FONO [IP]"}, Columna(frm, "aNom"))
                 End If
                 frm.Close()
             Next
