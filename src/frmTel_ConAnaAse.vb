@@ -179,7 +179,7 @@ Partial Public Class frmTel_ConAnaAse
 
     End Sub
 
-    Private Sub frmPol_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTel_ConAnaAse_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         Msg_Error()
@@ -194,7 +194,7 @@ Partial Public Class frmTel_ConAnaAse
         txtNombre.Focus()
     End Sub
 
-    Private Sub frmPol_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmTel_ConAnaAse_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
 
 #Region " Módulo de toolBar "

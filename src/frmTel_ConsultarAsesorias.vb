@@ -184,7 +184,7 @@ Public Class frmTel_ConsultarAsesorias
     ' Procedimiento para administrar el formulario
     '*********************************************************
     '
-    Private Sub frmPol_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTel_ConsultarAsesorias_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '-------------------------------
         ' Exhibe el logotipo 
@@ -223,7 +223,7 @@ Public Class frmTel_ConsultarAsesorias
 
     End Sub
 
-    Private Sub frmPol_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmTel_ConsultarAsesorias_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
     End Sub
 

@@ -10,7 +10,7 @@ Partial Public Class frmTel_MenuPrincipal
     ''' Startup runs each license and environment check in turn. Any failure closes the form and
     ''' leaves, so every later step relies on the earlier ones having passed.
     ''' </summary>
-    Private Sub frmPol_MenuPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTel_MenuPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The single-instance check is skipped when vantora.txt exists in the docs folder. The
         ' process list includes this process, so a count above 1 means another copy is running.
@@ -329,7 +329,7 @@ Partial Public Class frmTel_MenuPrincipal
 
     End Sub
     ' Cierra forma ---------------------------------------------------------------------------------
-    Private Sub frmPol_MenuPrincipal_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmTel_MenuPrincipal_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         ' An exit is logged only if startup completed.
         If modAccesoAutorizado = True Then
             strTipo = "S"

@@ -132,7 +132,7 @@ Public Module Apoyo
     Public Function Principal(Optional strUsuario As String = "001") As frmTel_MenuPrincipal
         Licencia(strUsuario)
         Dim frm As New frmTel_MenuPrincipal
-        GetType(Form).GetEvent("Load").RemoveEventHandler(frm, [Delegate].CreateDelegate(GetType(EventHandler), frm, "frmPol_MenuPrincipal_Load"))
+        GetType(Form).GetEvent("Load").RemoveEventHandler(frm, [Delegate].CreateDelegate(GetType(EventHandler), frm, "frmTel_MenuPrincipal_Load"))
         frm.Show()
         Dim m As New Modales()
         Fijar(frm, "strClaveAnos", "0001")
