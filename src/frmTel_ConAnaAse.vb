@@ -312,7 +312,6 @@ Partial Public Class frmTel_ConAnaAse
             dapCdx.Fill(dasCdx, "tblCdx")
             datCdx = dasCdx.Tables("tblCdx")
             If Not dasCdx Is Nothing Then
-                davCdx = New DataView
                 davCdx = dasCdx.Tables("tblCdx").DefaultView
                 grdCdx.DataSource = davCdx
                 If grdCdx.CurrentRowIndex <> -1 Then

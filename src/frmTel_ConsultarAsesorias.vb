@@ -350,7 +350,6 @@ Public Class frmTel_ConsultarAsesorias
                 datCdx = dasCdx.Tables("tblCdx")
             End With
             If Not dasCdx Is Nothing Then
-                davCdx = New DataView
                 davCdx = dasCdx.Tables("tblCdx").DefaultView
                 grdCdx.DataSource = davCdx
                 If grdCdx.CurrentRowIndex <> -1 Then
@@ -437,8 +436,8 @@ Public Class frmTel_ConsultarAsesorias
     '
     Private Sub Ejecuta_Filtro()
         '
-        strFecha1 = Format(CDate(dtpFechaIni.Value.Date), "yyyy-MM-dd")
-        strFecha2 = Format(CDate(dtpFechaFin.Value.Date.AddDays(1)), "yyyy-MM-dd")
+        strFecha1 = Format(dtpFechaIni.Value.Date, "yyyy-MM-dd")
+        strFecha2 = Format(dtpFechaFin.Value.Date.AddDays(1), "yyyy-MM-dd")
 
         ' Both ends of the range are inclusive whole days: the end bound is the day after. The
         ' #yyyy-MM-dd# literals do not depend on the culture's day and month order. The whole

@@ -4,28 +4,6 @@ Imports System.Data.SqlClient
 Partial Public Class frmTel_MenuPrincipal
     Inherits System.Windows.Forms.Form
 
-#Region "Controles"
-
-#End Region
-
-#Region "Conexiones con la Base de Datos Operativa"
-
-#End Region
-
-#Region "Conexiones con Base de Datos para Polizas"
-
-#End Region
-
-#Region "Captura de Fallas"
-#End Region
-
-#Region "Captura de Clientes"
-#End Region
-
-#Region "Variables generales"
-
-#End Region
-
 #Region "Crear Carpetas de Trabajos Realizados"
 
     ''' <summary>
@@ -358,7 +336,6 @@ Partial Public Class frmTel_MenuPrincipal
             datSis = dasSis.Tables("tabSis")
 
             If Not dasSis Is Nothing Then
-                davSis = New DataView
                 ' The view is kept in davSis so typing in txtSis filters the loaded rows without a
                 ' new query.
                 davSis = dasSis.Tables("tabSis").DefaultView
@@ -410,7 +387,6 @@ Partial Public Class frmTel_MenuPrincipal
             datCli = dasCli.Tables("tabCli")
 
             If Not dasCli Is Nothing Then
-                davCli = New DataView
                 ' The view is kept in davCli so typing in txtCli filters the loaded rows without a
                 ' new query.
                 davCli = dasCli.Tables("tabCli").DefaultView

@@ -146,7 +146,6 @@ Partial Public Class frmTel_MenuPrincipal
     Private Sub Enviar_Email()
         Dim MyMailMessage As MailMessage
 
-        Dim lstrEmiStaSup As Boolean = True
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         Try
             bolInter = False
@@ -174,7 +173,6 @@ Partial Public Class frmTel_MenuPrincipal
             Try
                 ' Creamos una instancia de SmtpClient y MailMessage.
                 Dim Smtp As New SmtpClient
-                MyMailMessage = New MailMessage
                 Smtp.Credentials = New System.Net.NetworkCredential(mDeEmi, mPswEmi)
                 ' Definimos propiedades del objeto SMTP.
                 Smtp.Port = mPtoSmtp
@@ -307,13 +305,12 @@ Partial Public Class frmTel_MenuPrincipal
     End Sub
     Private Sub Grabar_Mail()
 
-        strFechaG = Format(Today.Date, "yyyyMMdd").ToString
+        strFechaG = Format(Today.Date, "yyyyMMdd")
         strAsunto = mFol & " " & mFec & mAsuEmi
         ' The VALUES list has no column names, so it must follow the column order of OpeEnv. The
         ' second value is always "0".
         strDatos = "INSERT INTO OpeEnv VALUES (" & PreparaStr(strFechaG) & "," & PreparaStr("0") & "," & PreparaStr(lblNumCli.Text) & "," & PreparaStr(lblNomFis.Text) & "," & PreparaStr(lblMail.Text) & "," & PreparaStr(strAsunto) & "," & PreparaStr(strMensaje) & ")"
         dapDatos.InsertCommand = New SqlCommand(strDatos, cnnBDOpe)
-        strDatos = strDatos
         Actualiza_datosOpe()
 
     End Sub

@@ -405,9 +405,6 @@ Partial Public Class frmTel_MenuPrincipal
                 ' A failed save keeps the call on screen.
                 If bolError Then Exit Sub
 
-                If chkCancel.Checked = True Then
-                End If
-
                 Beep()
                 Inicializar_Campos()
                 ActivarInactivar_controles(False)
@@ -619,7 +616,7 @@ Partial Public Class frmTel_MenuPrincipal
                         ' Column 1 of OpeFol holds the last used folio. If it is unreadable, the
                         ' value is 0 and the next folio shown is 1. If no row matches, intFolio
                         ' keeps whatever it held before.
-                        intFolio = CInt(darFolio.GetInt32(1))
+                        intFolio = darFolio.GetInt32(1)
                     Catch expDatAdo As Exception
                         intFolio = 0
                     End Try

@@ -149,7 +149,7 @@ Partial Public Class frmTel_MenuPrincipal
 
         ' The date is stored as a "yyyyMMdd" string, e.g. 2 March gives "…0302" after the
         ' year.
-        strFechaG = Format(dtpFecAse.Value.Date, "yyyyMMdd").ToString
+        strFechaG = Format(dtpFecAse.Value.Date, "yyyyMMdd")
 
         Try
             strPol = "INSERT INTO PolHat VALUES (" & _
@@ -209,7 +209,7 @@ Partial Public Class frmTel_MenuPrincipal
         Else
             strSer = strCvePolAseTel
         End If
-        strFechaG = Format(dtpFecAse.Value.Date, "yyyyMMdd").ToString
+        strFechaG = Format(dtpFecAse.Value.Date, "yyyyMMdd")
         ' The cut to 200 characters happens after Proceso_Grabar has already inserted
         ' strDesAse into PolHat. Only PolHse gets the shortened text.
         If Len(strDesAse) > 200 Then
@@ -240,7 +240,7 @@ Partial Public Class frmTel_MenuPrincipal
         End If
         ' This is the date the record is written. strFechaG, by contrast, is the service date
         ' chosen in dtpFecAse.
-        strFechaR = Format(Today.Date, "yyyyMMdd").ToString
+        strFechaR = Format(Today.Date, "yyyyMMdd")
 
         Select Case chkCancel.Checked
             Case True
@@ -292,7 +292,7 @@ Partial Public Class frmTel_MenuPrincipal
         Try
             cnnBDSEG.ConnectionString = modstrCnnBDSEG
             cnnBDSEG.Open()
-            strAnos = "SELECT * FROM SegAnos WHERE SegAnos_Clave = " & PreparaStr(strClaveAnos.ToString)
+            strAnos = "SELECT * FROM SegAnos WHERE SegAnos_Clave = " & PreparaStr(strClaveAnos)
             cmdDatos = New SqlClient.SqlCommand(strAnos, cnnBDSEG)
             darTemp = cmdDatos.ExecuteReader()
 

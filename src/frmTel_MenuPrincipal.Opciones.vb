@@ -27,7 +27,7 @@ Partial Public Class frmTel_MenuPrincipal
                                 Case Else
                                     ' Up to the "30" mark on day zero, 60% of the rate is charged;
                                     ' for a rate of 100 that is 60.00.
-                                    txtCtoAse.Text = Format(0.6 * CDbl(mHorSop), "#,##0.00")
+                                    txtCtoAse.Text = Format(0.6 * mHorSop, "#,##0.00")
                             End Select
                         Case Else
                             txtCtoAse.Text = Format((Val(Mid(txtTieAse.Text, 1, 2)) * mHorSop) + mHorSop, "#,##0.00")
@@ -45,7 +45,7 @@ Partial Public Class frmTel_MenuPrincipal
                                 Case Is > "30"
                                     txtCtoAse.Text = Format(mHorSis, "#,##0.00")
                                 Case Else
-                                    txtCtoAse.Text = Format(0.6 * CDbl(mHorSis), "#,##0.00")
+                                    txtCtoAse.Text = Format(0.6 * mHorSis, "#,##0.00")
                             End Select
                         Case Else
                             txtCtoAse.Text = Format((Val(Mid(txtTieAse.Text, 1, 2)) * mHorSis) + mHorSis, "#,##0.00")
@@ -130,10 +130,10 @@ Partial Public Class frmTel_MenuPrincipal
             cnnBDSEG.Open()
             strOpciones = "SELECT * FROM SegOpciones WHERE SegOpciones_ClaveUsuarioSistema = @ClaveUsuarioSistema"
             cmdDatos = New SqlCommand(strOpciones, cnnBDSEG)
-            If strUsuarioSistema.ToString.Trim = "" Then
+            If strUsuarioSistema.Trim = "" Then
                 cmdDatos.Parameters.AddWithValue("@ClaveUsuarioSistema", DBNull.Value)
             Else
-                cmdDatos.Parameters.AddWithValue("@ClaveUsuarioSistema", strUsuarioSistema.ToString.Trim)
+                cmdDatos.Parameters.AddWithValue("@ClaveUsuarioSistema", strUsuarioSistema.Trim)
             End If
             darTemp = cmdDatos.ExecuteReader
             If darTemp.HasRows Then

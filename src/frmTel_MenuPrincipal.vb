@@ -9,12 +9,6 @@ Imports System.Management
 Partial Public Class frmTel_MenuPrincipal
     Inherits System.Windows.Forms.Form
 
-    'CLASES 
-
-    'Objetos 
-
-
-
     ''' <summary>
     ''' An open SqlDataReader keeps its SqlConnection busy. Unless the connection string enables
     ''' MultipleActiveResultSets, any other command on that connection fails until this reader is
