@@ -9,11 +9,11 @@ Partial Public Class frmTel_MenuPrincipal
     ''' timer and the timer stops itself after a full turn.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim points9() As System.Drawing.Point
-        Dim cos_theta, a9, b9 As Single
-        Dim gr9 As Graphics
-        Dim i9 As Long
-        Dim sin_theta, ang9 As Single
+        Dim points() As System.Drawing.Point
+        Dim cos_theta, a, b As Single
+        Dim gr As Graphics
+        Dim i As Long
+        Dim sin_theta, ang As Single
 
         ' The angle drawn is the value before the increment, so the first tick of a cycle draws
         ' intIr's starting value and the final tick draws 360.
@@ -22,73 +22,73 @@ Partial Public Class frmTel_MenuPrincipal
         ' Make a working bitmap.
         Dim img As Bitmap = New Bitmap(PicLogoF.Image)
         ' Corners are held as integer Points, so every Single stored into them below is rounded.
-        Dim wid9 As Single = img.Width
-        Dim hgt9 As Single = img.Height
+        Dim wid As Single = img.Width
+        Dim hgt As Single = img.Height
 
         ' Make an array of points defining the corners of the image.
-        points9 = {New Point(0, 0), New Point(CInt(wid9), 0), New Point(0, CInt(hgt9)), New Point(CInt(wid9), CInt(hgt9))}
+        points = {New Point(0, 0), New Point(CInt(wid), 0), New Point(0, CInt(hgt)), New Point(CInt(wid), CInt(hgt))}
 
         ' Translate the rectangle to center it at the origin.
-        a9 = wid9 / 2
-        ' With an odd size the centre is a half pixel, so corners round: width 101 gives a9 =
+        a = wid / 2
+        ' With an odd size the centre is a half pixel, so corners round: width 101 gives a =
         ' 50.5, and the corners become -50 and 50 under VB's round-half-to-even.
-        b9 = hgt9 / 2
-        For i9 = 0 To 3
-            points9(i9).X -= a9
-            points9(i9).Y -= b9
-        Next i9
+        b = hgt / 2
+        For i = 0 To 3
+            points(i).X -= a
+            points(i).Y -= b
+        Next i
 
         ' Rotate.
-        ang9 = Single.Parse(strRota) * Math.PI / 180
+        ang = Single.Parse(strRota) * Math.PI / 180
         ' The angle is in degrees and converted to radians here, so 90 becomes π/2.
-        sin_theta = Math.Sin(ang9)
-        cos_theta = Math.Cos(ang9)
+        sin_theta = Math.Sin(ang)
+        cos_theta = Math.Cos(ang)
 
         Dim x, y As Single
-        For i9 = 0 To 3
-            x = points9(i9).X
-            y = points9(i9).Y
+        For i = 0 To 3
+            x = points(i).X
+            y = points(i).Y
             ' This applies the transpose of the usual rotation matrix; at 90 degrees the corner
             ' (10, 0) moves to (0, -10).
-            points9(i9).X = x * cos_theta + y * sin_theta
-            points9(i9).Y = -x * sin_theta + y * cos_theta
-        Next i9
+            points(i).X = x * cos_theta + y * sin_theta
+            points(i).Y = -x * sin_theta + y * cos_theta
+        Next i
 
         ' Translate so X >= 0 and Y >= 0 for all corners.
-        Dim xmin As Single = points9(0).X
-        Dim ymin As Single = points9(0).Y
-        For i9 = 1 To 3
-            If xmin > points9(i9).X Then xmin = points9(i9).X
-            If ymin > points9(i9).Y Then ymin = points9(i9).Y
-        Next i9
+        Dim xmin As Single = points(0).X
+        Dim ymin As Single = points(0).Y
+        For i = 1 To 3
+            If xmin > points(i).X Then xmin = points(i).X
+            If ymin > points(i).Y Then ymin = points(i).Y
+        Next i
 
         ' xmin and ymin keep their negative values after this loop and set the output size.
         ' Because the corners are symmetric about the origin, the rotated box is twice their
         ' magnitude. A 100x50 logo gives 100x50 at 0 degrees and 50x100 at 90 degrees.
-        For i9 = 0 To 3
-            points9(i9).X -= xmin
-            points9(i9).Y -= ymin
-        Next i9
+        For i = 0 To 3
+            points(i).X -= xmin
+            points(i).Y -= ymin
+        Next i
 
         ' Create the result Bitmap.
-        Dim bm_out9 As New Bitmap( _
+        Dim bm_out As New Bitmap( _
             CInt(-2 * xmin), CInt(-2 * ymin))
-        gr9 = Graphics.FromImage(bm_out9)
+        gr = Graphics.FromImage(bm_out)
 
         ' Drop the last corner lest we confuse DrawImage,
         ' which expects an array of three corners.
-        ReDim Preserve points9(2)
+        ReDim Preserve points(2)
 
         ' DrawImage takes the upper-left, upper-right and lower-left destination corners in that
         ' order. That is the order the array was built in, so the dropped fourth point is the
         ' lower-right corner.
-        gr9.DrawImage(img, points9)
-        gr9.Dispose()
+        gr.DrawImage(img, points)
+        gr.Dispose()
         img.Dispose()
 
         ' The previous frame is released once it is replaced, so each tick frees its bitmap.
         Dim imgAnt As Image = PicLogo.Image
-        PicLogo.Image = bm_out9
+        PicLogo.Image = bm_out
         If Not imgAnt Is Nothing Then imgAnt.Dispose()
         ' Once 360 has been drawn the spin stops, and the counter restarts at 1 for the next cycle
         ' started by Timer2.
