@@ -215,7 +215,6 @@ Partial Public Class frmTel_ConAnaAse
                 ' rows on screen.
                 modDataView = davCdx
                 ' The date range labels the report and bounds the query in Exhibe_Asesorias.
-                modFiltros = dtpFechaIni.Value.ToShortDateString & " al " & dtpFechaFin.Value.ToShortDateString
                 If txtNombre.Text <> "" Then
                     modFiltros = dtpFechaIni.Value.ToShortDateString & " al " & dtpFechaFin.Value.ToShortDateString & ",  " & txtNombre.Text.Trim
                 Else

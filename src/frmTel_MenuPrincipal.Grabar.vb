@@ -334,7 +334,6 @@ Partial Public Class frmTel_MenuPrincipal
         Finally
             cmdDatos.Dispose()
             cnnBDPol.Close()
-            cmdDatos.Dispose()
         End Try
     End Sub
 
