@@ -1,3 +1,4 @@
 Public Class frmTel_AnoOperacion
+    Inherits System.Windows.Forms.Form
 
 End Class
